@@ -334,7 +334,7 @@ Module modMain
                     If status = "" Then
                         item.SubItems.Add(certInfo.StatusMessage)
                     Else
-                        item.SubItems.Add("")
+                        item.SubItems.Add(status)
                     End If
                 Else
                     item.SubItems.Add("")

@@ -282,7 +282,7 @@ Module moduleProcessVerify
                     If signedXml.Signature.KeyInfo.GetXml.InnerText.Length > 0 AndAlso _
                                                 signedXml.Signature.KeyInfo.GetXml.GetElementsByTagName("X509Certificate").Item(0) IsNot Nothing Then
 
-                        CertInfo.Certificate = New X509Certificate2(System.Text.Encoding.UTF8.GetBytes(signedXml.Signature.KeyInfo.GetXml().GetElementsByTagName("X509Certificate").Item(0).InnerText))
+                        CertInfo.Certificate = New X509Certificate2(Convert.FromBase64String(signedXml.Signature.KeyInfo.GetXml().GetElementsByTagName("X509Certificate").Item(0).InnerText))
                     End If
                     If CertInfo.Certificate Is Nothing Then
                         'No certificate embedded in this signature.

@@ -1,0 +1,138 @@
+Imports System.Collections.Concurrent
+Imports System.Reflection
+Imports System.Security.Cryptography.X509Certificates
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Runs each test on one long-lived user-interface thread, as the program runs, and answers the
+''' modal windows that a job opens.
+''' </summary>
+Public Module TestHelpers
+    Private ReadOnly Work As New BlockingCollection(Of Action)
+    Private UiThread As Thread
+
+    ''' <summary>
+    ''' Runs body on the UI thread and rethrows what it throws.
+    ''' </summary>
+    Public Sub RunOnUi(body As Action)
+        If UiThread Is Nothing Then
+            UiThread = New Thread(Sub()
+                                      SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
+                                      For Each item As Action In Work.GetConsumingEnumerable()
+                                          item()
+                                      Next
+                                  End Sub) With {.IsBackground = True}
+            UiThread.SetApartmentState(ApartmentState.STA)
+            UiThread.Start()
+        End If
+        Dim failure As Exception = Nothing
+        Using done As New ManualResetEventSlim
+            Work.Add(Sub()
+                         Try
+                             body()
+                         Catch ex As Exception
+                             failure = ex
+                         Finally
+                             done.Set()
+                         End Try
+                     End Sub)
+            done.Wait()
+        End Using
+        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+    End Sub
+
+    ''' <summary>
+    ''' Forgets every saved setting and the log, and starts the shared state afresh.
+    ''' </summary>
+    Public Sub ResetProgram()
+        For Each form As Form In Application.OpenForms.Cast(Of Form).ToList()
+            form.Dispose()
+        Next
+        Try
+            DeleteSetting(My.Application.Info.AssemblyName)
+        Catch
+        End Try
+        File.Delete(modMain.LogFileName)
+        modMain.CertificateSettings = New classSettings
+        modMain.ProfSealInfo = New classProfessionalSealInfo
+        modMain.CertInfoSelect = Nothing
+        modMain.CertInfoVerify = Nothing
+        modMain.ProcessingCanceled = False
+        modMain.ProgramExited = False
+    End Sub
+
+    ''' <summary>
+    ''' Creates and shows the main window as the program's start does, so its Load runs.
+    ''' </summary>
+    Public Function StartMain() As formMain
+        Dim main As New formMain
+        main.Show()
+        Application.DoEvents()
+        Return main
+    End Function
+
+    ''' <summary>
+    ''' Closes the main window as the user does, which saves the settings.
+    ''' </summary>
+    Public Sub ExitMain(main As formMain)
+        main.Close()
+        Application.DoEvents()
+    End Sub
+
+    Public Function DataFile(name As String) As String
+        Return Path.Combine(Path.GetDirectoryName(GetType(TestHelpers).Assembly.Location), "data", name)
+    End Function
+
+    Public Function NewFolder() As String
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "RenlaVikTests", Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(folder)
+        Return folder
+    End Function
+
+    Public Function ValidCertificate() As X509Certificate2
+        Return New X509Certificate2(File.ReadAllBytes(DataFile("valid.pfx")), "secret")
+    End Function
+
+    ''' <summary>
+    ''' While body runs, each modal window that opens is read (its title, its controls' texts and
+    ''' a message box's text) and handed to answer, which acts on it and returns the result that
+    ''' closes it (None: answer closed it). Returns what each window showed.
+    ''' </summary>
+    Public Function Answering(answer As Func(Of Form, DialogResult), body As Action) As List(Of String)
+        Dim seen As New List(Of String)
+        Dim handled As New HashSet(Of Form)
+        Using timer As New Windows.Forms.Timer With {.Interval = 100}
+            AddHandler timer.Tick, Sub()
+                                       For Each window As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                           If window.Modal AndAlso window.Visible AndAlso handled.Add(window) Then
+                                               seen.Add(TextsOf(window))
+                                               Dim result As DialogResult = answer(window)
+                                               If result <> DialogResult.None Then window.DialogResult = result
+                                           End If
+                                       Next
+                                   End Sub
+            timer.Start()
+            body()
+        End Using
+        Return seen
+    End Function
+
+    Public Function TextsOf(control As Control) As String
+        Dim text As String = control.Text
+        Dim message As FieldInfo = control.GetType.GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
+        If message IsNot Nothing Then text &= " " & message.GetValue(control)
+        For Each child As Control In control.Controls
+            text &= " " & TextsOf(child)
+        Next
+        Return text
+    End Function
+
+    ''' <summary>
+    ''' The rows of a two-column list view as "label=value".
+    ''' </summary>
+    Public Function Rows(list As ListView) As List(Of String)
+        Return list.Items.Cast(Of ListViewItem).Select(Function(item) item.Text & "=" & item.SubItems(1).Text).ToList()
+    End Function
+End Module

@@ -91,8 +91,40 @@ Public Module TestHelpers
         Return folder
     End Function
 
-    Public Function ValidCertificate() As X509Certificate2
-        Return New X509Certificate2(File.ReadAllBytes(DataFile("valid.pfx")), "secret")
+    ''' <summary>
+    ''' Adds the public part of a test certificate to a store of the current user, as an import
+    ''' does; Mono keeps no private key there.
+    ''' </summary>
+    Public Function AddToStore(pfx As String, name As StoreName) As X509Certificate2
+        Dim certificate As New X509Certificate2(New X509Certificate2(File.ReadAllBytes(DataFile(pfx)), "secret").RawData)
+        Dim store As New X509Store(name, StoreLocation.CurrentUser)
+        store.Open(OpenFlags.ReadWrite)
+        store.Add(certificate)
+        store.Close()
+        Return certificate
+    End Function
+
+    ''' <summary>
+    ''' Chooses a PFX file's certificate through Choose Certificate and accepts the Professional
+    ''' Info dialog that follows. Returns what the windows showed.
+    ''' </summary>
+    Public Function ChoosePfx(main As formMain, pfx As String, password As String) As List(Of String)
+        Return Answering(Function(window)
+                             Dim dialog = TryCast(window, formCertificate)
+                             If dialog IsNot Nothing Then
+                                 dialog.RadioButtonPFXDigitalCertificateFile.Checked = True
+                                 dialog.TextBoxPFXCertificateFile.Text = DataFile(pfx)
+                                 dialog.TextBoxPFXCertificatePassword.Text = password
+                                 If Not dialog.ButtonOK.Enabled Then Return DialogResult.Cancel
+                                 dialog.ButtonOK.PerformClick()
+                                 Return If(dialog.Visible, DialogResult.Cancel, DialogResult.None)
+                             End If
+                             If TypeOf window Is formProfessionalSealInfo Then
+                                 DirectCast(window, formProfessionalSealInfo).ButtonOK.PerformClick()
+                                 Return DialogResult.None
+                             End If
+                             Return DialogResult.OK
+                         End Function, Sub() main.ButtonChooseCertificate.PerformClick())
     End Function
 
     ''' <summary>
@@ -103,19 +135,30 @@ Public Module TestHelpers
     Public Function Answering(answer As Func(Of Form, DialogResult), body As Action) As List(Of String)
         Dim seen As New List(Of String)
         Dim handled As New HashSet(Of Form)
+        Dim failure As Exception = Nothing
         Using timer As New Windows.Forms.Timer With {.Interval = 100}
             AddHandler timer.Tick, Sub()
                                        For Each window As Form In Application.OpenForms.Cast(Of Form).ToList()
                                            If window.Modal AndAlso window.Visible AndAlso handled.Add(window) Then
                                                seen.Add(TextsOf(window))
-                                               Dim result As DialogResult = answer(window)
-                                               If result <> DialogResult.None Then window.DialogResult = result
+                                               ' Answered from the message loop, so the timer goes on
+                                               ' ticking for a window that the answer opens.
+                                               window.BeginInvoke(Sub()
+                                                                      Dim result As DialogResult = DialogResult.Cancel
+                                                                      Try
+                                                                          result = answer(window)
+                                                                      Catch ex As Exception
+                                                                          failure = If(failure, ex)
+                                                                      End Try
+                                                                      If result <> DialogResult.None AndAlso Not window.IsDisposed Then window.DialogResult = result
+                                                                  End Sub)
                                            End If
                                        Next
                                    End Sub
             timer.Start()
             body()
         End Using
+        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
         Return seen
     End Function
 

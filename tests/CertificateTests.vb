@@ -37,4 +37,51 @@ Public Class CertificateTests
                     ExitMain(main)
                 End Sub)
     End Sub
+
+    <Fact>
+    Public Sub ChoosingStoreCertificateListsItAndRefusesOneWithoutKey()
+        RunOnUi(Sub()
+                    Dim signer As X509Certificate2 = AddToStore("valid.pfx", StoreName.My)
+                    AddToStore("expired.pfx", StoreName.My)
+                    ResetProgram()
+                    Dim main As formMain = StartMain()
+                    Dim listed, current As String(), details As List(Of String) = Nothing
+                    Dim seen As List(Of String) = Answering(
+                        Function(window)
+                            Dim dialog = TryCast(window, formCertificate)
+                            If dialog Is Nothing Then Return DialogResult.OK
+                            Dim names = Function() dialog.ComboBoxCertificates.Items.Cast(Of classX509Certificate).Select(Function(c) c.DisplayName).ToArray()
+                            dialog.ComboBoxStoreName.SelectedItem = StoreName.Root
+                            dialog.ComboBoxStoreName.SelectedItem = StoreName.My
+                            current = names()
+                            dialog.CheckBoxShowShowCurrentOnly.Checked = False
+                            listed = names()
+                            dialog.ComboBoxCertificates.SelectedIndex = Array.IndexOf(listed, "Test Signer")
+                            details = Rows(dialog.ListViewCertiticateInfo)
+                            dialog.buttonShowCertificate.PerformClick()
+                            dialog.ButtonOK.PerformClick()
+                            Return DialogResult.Cancel
+                        End Function, Sub() main.ButtonChooseCertificate.PerformClick())
+
+                    Assert.Contains("Test Signer", current)
+                    Assert.DoesNotContain("Expired Signer", current)
+                    Assert.Contains("Expired Signer", listed)
+                    Assert.Contains("Subject=Test Signer", details)
+                    Assert.Contains(seen, Function(text) text.StartsWith("Certificate") AndAlso text.Contains("Thumbprint: " & signer.Thumbprint))
+                    Assert.Contains(seen, Function(text) text.Contains("There is no private key."))
+
+                    ' A saved identifier opens the dialog on its certificate and is found again at the next start.
+                    modMain.CertificateSettings.Identifier = New classX509Certificate.classCertificateIdentifier(signer.Thumbprint, StoreLocation.CurrentUser, StoreName.My).ToString
+                    ExitMain(main)
+                    main = StartMain()
+                    Assert.Contains("Subject=Test Signer", Rows(main.ListViewCertiticateInfo))
+                    Dim selected As String = Nothing
+                    Answering(Function(window)
+                                  selected = DirectCast(window, formCertificate).ComboBoxCertificates.Text
+                                  Return DialogResult.Cancel
+                              End Function, Sub() main.ButtonChooseCertificate.PerformClick())
+                    Assert.Equal("Test Signer", selected)
+                    ExitMain(main)
+                End Sub)
+    End Sub
 End Class

@@ -50,10 +50,13 @@ Public Module TestHelpers
         For Each form As Form In Application.OpenForms.Cast(Of Form).ToList()
             form.Dispose()
         Next
-        Try
-            DeleteSetting(My.Application.Info.AssemblyName)
-        Catch
-        End Try
+        For Each section As String In {"Settings", "ProfessionalSeal"}
+            Try
+                DeleteSetting(GetType(formMain).Assembly.GetName.Name, section)
+            Catch
+                ' Nothing saved yet.
+            End Try
+        Next
         File.Delete(modMain.LogFileName)
         modMain.CertificateSettings = New classSettings
         modMain.ProfSealInfo = New classProfessionalSealInfo

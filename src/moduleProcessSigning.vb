@@ -151,7 +151,8 @@ Module moduleProcessSigning
     End Function
 
     Private Sub WorkCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs)
-        Status = CStr(e.Result)
+        ' A canceled worker has no result: reading it throws, and the loop would never be released.
+        If Not e.Cancelled Then Status = CStr(e.Result)
         ' Clearing wait releases the polling loop in SignXmlFile.
         wait = False
     End Sub

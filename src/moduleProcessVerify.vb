@@ -207,7 +207,8 @@ Module moduleProcessVerify
     End Function
 
     Private Sub WorkCompleted(ByVal sender As Object, ByVal e As RunWorkerCompletedEventArgs)
-        CertInfo = e.Result
+        ' A canceled worker has no result: reading it throws, and the loop would never be released.
+        If Not e.Cancelled Then CertInfo = e.Result
         wait = False
         Try
             If CertInfo.StatusMessage = X509_MISSING Then

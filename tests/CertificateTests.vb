@@ -45,7 +45,7 @@ Public Class CertificateTests
                     AddToStore("expired.pfx", StoreName.My)
                     ResetProgram()
                     Dim main As formMain = StartMain()
-                    Dim listed, current As String(), details As List(Of String) = Nothing
+                    Dim listed As String() = Nothing, current As String() = Nothing, details As List(Of String) = Nothing
                     Dim seen As List(Of String) = Answering(
                         Function(window)
                             Dim dialog = TryCast(window, formCertificate)

@@ -95,6 +95,38 @@ Public Module TestHelpers
     End Function
 
     ''' <summary>
+    ''' Writes a small XML file into folder and returns its path.
+    ''' </summary>
+    Public Function WriteXml(folder As String, name As String) As String
+        Dim file As String = Path.Combine(folder, name)
+        IO.File.WriteAllText(file, "<plan><sheet number=""1"">Bridge</sheet></plan>")
+        Return file
+    End Function
+
+    ''' <summary>
+    ''' Signs the files as Apply Signature does once they are chosen.
+    ''' </summary>
+    Public Sub SignFiles(ParamArray files() As String)
+        modMain.XMLInputFileNames = files
+        SignXMLFiles()
+    End Sub
+
+    ''' <summary>
+    ''' Verifies the files as Verify Signature does once they are chosen.
+    ''' </summary>
+    Public Sub VerifyFiles(ParamArray files() As String)
+        modMain.XMLFileNamesSigned = files
+        VerifyXMLFiles()
+    End Sub
+
+    ''' <summary>
+    ''' The cells of a Results row.
+    ''' </summary>
+    Public Function Cells(item As ListViewItem) As String()
+        Return item.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(cell) cell.Text).ToArray()
+    End Function
+
+    ''' <summary>
     ''' Adds the public part of a test certificate to a store of the current user, as an import
     ''' does; Mono keeps no private key there.
     ''' </summary>

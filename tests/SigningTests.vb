@@ -1,0 +1,86 @@
+Imports System.Xml
+
+Public Class SigningTests
+
+    <Fact>
+    Public Sub SigningOneFileWritesSealSignatureAndResultsRow()
+        RunOnUi(Sub()
+                    ResetProgram()
+                    Dim main As formMain = StartMain()
+                    ChoosePfx(main, "valid.pfx", "secret")
+                    Dim folder As String = NewFolder()
+                    Dim input As String = WriteXml(folder, "plan.xml")
+
+                    SignFiles(input)
+
+                    Dim output As String = Path.Combine(folder, "plan_Signed.xml")
+                    Dim doc As New XmlDocument
+                    doc.Load(output)
+                    Dim seal As XmlNode = doc.DocumentElement("ProfessionalSealInfo", "http://www.roads.example/ecso")
+                    Assert.Equal({"legalReference", "DateTime", "Signatory", "QualifyingStatement"}, seal.ChildNodes.Cast(Of XmlNode).Select(Function(n) n.LocalName).ToArray())
+                    Assert.Equal("Test Signer", seal("Signatory", seal.NamespaceURI).InnerText)
+                    Assert.Equal(1, doc.GetElementsByTagName("X509Certificate", "http://www.w3.org/2000/09/xmldsig#").Count)
+                    Assert.Equal("XML file signed as - " & output, main.ToolStripStatusLabel1.Text)
+                    Dim row As String() = Cells(main.ListViewResults.Items(0))
+                    Assert.Equal({"plan.xml", "Test Signer", "Test Signer", output, "Test Signer"}, row.Take(5).ToArray())
+                    Assert.NotEmpty(row(5))
+                    Assert.Equal({"Rule 61G15-23.004, F.A.C.", Global.RenlaVik.My.MySettings.Default.QualifyingStatement, "File signed successfully."}, row.Skip(6).ToArray())
+                    ExitMain(main)
+                End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SigningSeveralFilesReportsEachAndTheBatch()
+        RunOnUi(Sub()
+                    ResetProgram()
+                    Dim main As formMain = StartMain()
+                    ChoosePfx(main, "valid.pfx", "secret")
+                    Dim folder As String = NewFolder()
+                    Dim output As String = NewFolder()
+                    modMain.CertificateSettings.OutputFolder = output
+                    modMain.CertificateSettings.OutputSuffix = "-v2"
+
+                    SignFiles(WriteXml(folder, "a.xml"), WriteXml(folder, "b.xml"))
+                    Assert.Equal("All XML files signed.", main.ToolStripStatusLabel1.Text)
+                    Assert.Same(main.TabPageResults, main.TabControlMain.SelectedTab)
+                    Assert.True(File.Exists(Path.Combine(output, "a-v2.xml")))
+                    Assert.True(File.Exists(Path.Combine(output, "b-v2.xml")))
+
+                    Dim text As String = Path.Combine(folder, "notes.txt")
+                    File.WriteAllText(text, "not XML")
+                    SignFiles(WriteXml(folder, "c.xml"), text)
+                    Assert.Equal("At least one file FAILED to sign.", main.ToolStripStatusLabel1.Text)
+                    Dim failed As String() = Cells(main.ListViewResults.Items(3))
+                    Assert.Equal("notes.txt", failed(0))
+                    Assert.Contains("Data at the root level is invalid", failed(8))
+                    Assert.False(File.Exists(Path.Combine(output, "notes-v2.txt")))
+                    ExitMain(main)
+                End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CancelDuringAFileStopsSigning()
+        RunOnUi(Sub()
+                    ResetProgram()
+                    Dim main As formMain = StartMain()
+                    ChoosePfx(main, "valid.pfx", "secret")
+                    Dim folder As String = NewFolder()
+                    Using timer As New Windows.Forms.Timer With {.Interval = 10}
+                        AddHandler timer.Tick, Sub()
+                                                   Dim progress = Application.OpenForms.OfType(Of formProgressIndicator).FirstOrDefault(Function(f) f.Visible)
+                                                   If progress IsNot Nothing Then progress.ButtonProcessCancel.PerformClick()
+                                               End Sub
+                        timer.Start()
+                        Dim big As String = Path.Combine(folder, "big.xml")
+                        File.WriteAllText(big, "<plan>" & String.Join("", Enumerable.Repeat("<sheet number=""1"">Bridge</sheet>", 200000)) & "</plan>")
+                        SignFiles(big, WriteXml(folder, "b.xml"), WriteXml(folder, "c.xml"))
+                    End Using
+                    Assert.Equal("Signing process canceled.", main.ToolStripStatusLabel1.Text)
+                    Assert.Equal(1, main.ListViewResults.Items.Count)
+                    Assert.False(File.Exists(Path.Combine(folder, "big_Signed.xml")))
+                    Assert.False(File.Exists(Path.Combine(folder, "b_Signed.xml")))
+                    Assert.False(modMain.ProcessingCanceled)
+                    ExitMain(main)
+                End Sub)
+    End Sub
+End Class

@@ -127,6 +127,46 @@ Public Module TestHelpers
     End Function
 
     ''' <summary>
+    ''' Puts a notepad.exe on PATH that records each file it is handed, one line each, in the
+    ''' returned file.
+    ''' </summary>
+    Public Function RecordingNotepad() As String
+        Dim folder As String = NewFolder()
+        Dim record As String = Path.Combine(folder, "opened")
+        Dim script As String = Path.Combine(folder, "notepad.exe")
+        File.WriteAllText(script, "#!/bin/sh" & vbLf & "echo ""$*"" >> '" & record & "'" & vbLf)
+        Process.Start("chmod", "+x """ & script & """").WaitForExit()
+        Environment.SetEnvironmentVariable("PATH", folder & Path.PathSeparator & Environment.GetEnvironmentVariable("PATH"))
+        Return record
+    End Function
+
+    ''' <summary>
+    ''' The lines of a file once it has count of them, waiting up to ten seconds.
+    ''' </summary>
+    Public Function WaitForLines(file As String, count As Integer) As String()
+        For attempt As Integer = 1 To 100
+            If IO.File.Exists(file) AndAlso IO.File.ReadAllLines(file).Length >= count Then Exit For
+            Thread.Sleep(100)
+        Next
+        Return If(IO.File.Exists(file), IO.File.ReadAllLines(file), {})
+    End Function
+
+    ''' <summary>
+    ''' Raises a protected Control event method, such as OnMouseDown, as the window system does.
+    ''' </summary>
+    Public Sub Raise(control As Control, method As String, args As EventArgs)
+        control.GetType.GetMethod(method, BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, {args.GetType}, Nothing).Invoke(control, {args})
+    End Sub
+
+    ''' <summary>
+    ''' Presses the right mouse button on a Results row, as the user does to open its menu.
+    ''' </summary>
+    Public Sub PressOnRow(main As formMain, index As Integer)
+        Dim bounds As Rectangle = main.ListViewResults.Items(index).Bounds
+        Raise(main.ListViewResults, "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, bounds.X + 5, bounds.Y + bounds.Height \ 2, 0))
+    End Sub
+
+    ''' <summary>
     ''' Adds the public part of a test certificate to a store of the current user, as an import
     ''' does; Mono keeps no private key there.
     ''' </summary>

@@ -83,4 +83,23 @@ Public Class SigningTests
                     ExitMain(main)
                 End Sub)
     End Sub
+
+    <Fact>
+    Public Sub WorkerLogLinesReachTheLogTabOnceTheFileIsDone()
+        RunOnUi(Sub()
+                    ResetProgram()
+                    Dim main As formMain = StartMain()
+                    ChoosePfx(main, "valid.pfx", "secret")
+                    Dim text As String = Path.Combine(NewFolder(), "notes.txt")
+                    File.WriteAllText(text, "not XML")
+
+                    SignFiles(text)
+
+                    Dim failure = Function(line As String) line.StartsWith("Exception in: SignXMLFile_DoWork Reason: Data at the root level is invalid")
+                    Assert.Single(main.ListViewLog.Items.Cast(Of ListViewItem).Select(Function(item) item.Text).Where(failure))
+                    Assert.Single(File.ReadAllLines(modMain.LogFileName).Where(failure))
+                    Assert.Equal("FAILED to sign file - " & text, main.ToolStripStatusLabel1.Text)
+                    ExitMain(main)
+                End Sub)
+    End Sub
 End Class

@@ -47,9 +47,6 @@ Public Module TestHelpers
     ''' Forgets every saved setting and the log, and starts the shared state afresh.
     ''' </summary>
     Public Sub ResetProgram()
-        For Each form As Form In Application.OpenForms.Cast(Of Form).ToList()
-            form.Dispose()
-        Next
         For Each section As String In {"Settings", "ProfessionalSeal"}
             Try
                 DeleteSetting(GetType(formMain).Assembly.GetName.Name, section)
@@ -58,6 +55,16 @@ Public Module TestHelpers
             End Try
         Next
         File.Delete(modMain.LogFileName)
+        FreshState()
+    End Sub
+
+    ''' <summary>
+    ''' The shared state of a program that has just started.
+    ''' </summary>
+    Private Sub FreshState()
+        For Each form As Form In Application.OpenForms.Cast(Of Form).ToList()
+            form.Dispose()
+        Next
         modMain.CertificateSettings = New classSettings
         modMain.ProfSealInfo = New classProfessionalSealInfo
         modMain.CertInfoSelect = Nothing
@@ -83,6 +90,15 @@ Public Module TestHelpers
         main.Close()
         Application.DoEvents()
     End Sub
+
+    ''' <summary>
+    ''' Exits the program and starts it again.
+    ''' </summary>
+    Public Function RestartMain(main As formMain) As formMain
+        ExitMain(main)
+        FreshState()
+        Return StartMain()
+    End Function
 
     Public Function DataFile(name As String) As String
         Return Path.Combine(Path.GetDirectoryName(GetType(TestHelpers).Assembly.Location), "data", name)
@@ -183,13 +199,14 @@ Public Module TestHelpers
     ''' Chooses a PFX file's certificate through Choose Certificate and accepts the Professional
     ''' Info dialog that follows. Returns what the windows showed.
     ''' </summary>
-    Public Function ChoosePfx(main As formMain, pfx As String, password As String) As List(Of String)
+    Public Function ChoosePfx(main As formMain, pfx As String, password As String, Optional savePassword As Boolean = False) As List(Of String)
         Return Answering(Function(window)
                              Dim dialog = TryCast(window, formCertificate)
                              If dialog IsNot Nothing Then
                                  dialog.RadioButtonPFXDigitalCertificateFile.Checked = True
                                  dialog.TextBoxPFXCertificateFile.Text = DataFile(pfx)
                                  dialog.TextBoxPFXCertificatePassword.Text = password
+                                 dialog.CheckBoxSavePassword.Checked = savePassword
                                  If Not dialog.ButtonOK.Enabled Then Return DialogResult.Cancel
                                  dialog.ButtonOK.PerformClick()
                                  Return If(dialog.Visible, DialogResult.Cancel, DialogResult.None)

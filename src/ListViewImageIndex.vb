@@ -1,13 +1,14 @@
 ''' <summary>
-''' Images of the signature properties list, in the order of the designer's image list.
+''' Images of the signature properties list: the same image list as StatusImages, under the names
+''' that the verification code uses.
 ''' </summary>
 Public Enum ListViewImageIndex
-    IssuerIcon = 0
-    CertificateIcon = 1
-    SigningAlgorithmIcon = 2
-    SignedIcon = 3
-    NotSignedIcon = 4
-    DateTimeSignedIcon = 5
-    SignedByIcon = 6
-    ReferenceLegalIcon = 8
+    IssuerIcon = StatusImages.Issuer
+    CertificateIcon = StatusImages.Subject
+    SigningAlgorithmIcon = StatusImages.Algorithm
+    SignedIcon = StatusImages.Valid
+    NotSignedIcon = StatusImages.Invalid
+    DateTimeSignedIcon = StatusImages.Timestamp
+    SignedByIcon = StatusImages.SignedBy
+    ReferenceLegalIcon = StatusImages.Legal
 End Enum

@@ -13,10 +13,14 @@ Public Class X509Certificate2UI
     End Sub
 
     Public Shared Sub DisplayCertificate(certificate As X509Certificate2, hwndParent As IntPtr)
-        Using viewer As New Form, text As New TextBox
+        Using viewer As New Form, text As New TextBox, close As New Button
             viewer.Text = "Certificate"
             viewer.ClientSize = New Size(520, 200)
             viewer.StartPosition = FormStartPosition.CenterScreen
+            close.Text = "Close"
+            close.Dock = DockStyle.Bottom
+            viewer.CancelButton = close
+            viewer.Controls.Add(close)
             text.Dock = DockStyle.Fill
             text.Multiline = True
             text.ReadOnly = True
@@ -27,6 +31,7 @@ Public Class X509Certificate2UI
                         "Thumbprint: " & certificate.Thumbprint & vbCrLf &
                         "Serial number: " & certificate.SerialNumber
             viewer.Controls.Add(text)
+            text.Select(0, 0)
             viewer.ShowDialog()
         End Using
     End Sub

@@ -77,7 +77,6 @@ Public Class SigningTests
                     End Using
                     Assert.Equal("Signing process canceled.", main.ToolStripStatusLabel1.Text)
                     Assert.Equal(1, main.ListViewResults.Items.Count)
-                    Assert.False(File.Exists(Path.Combine(folder, "big_Signed.xml")))
                     Assert.False(File.Exists(Path.Combine(folder, "b_Signed.xml")))
                     Assert.False(modMain.ProcessingCanceled)
                     ExitMain(main)

@@ -209,8 +209,8 @@ Module moduleProcessSigning
                         zNode1.AppendChild(zNode)
 
                         zNode = xmlDoc.CreateNode(XmlNodeType.Element, "peltelin", "DateTime", "http://www.roads.example/ecso")
-                        Dim tsp As TimeSpan = DateTime.Now - DateTime.UtcNow
-                        Dim SignedDate As String = ProfSealInfo.DateTime.ToLocalTime.ToString("yyyy-MM-ddTHH:mm:ss") + tsp.Hours.ToString + ":00"
+                        Dim tsp As TimeSpan = TimeZoneInfo.Local.GetUtcOffset(DateTime.Now)
+                        Dim SignedDate As String = ProfSealInfo.DateTime.ToLocalTime.ToString("yyyy-MM-ddTHH:mm:ss") + tsp.Hours.ToString("+0;-0") + ":00"
                         zNode.InnerText = SignedDate
                         zNode1.AppendChild(zNode)
 

@@ -11,7 +11,9 @@ Public Class SigningTests
                     Dim folder As String = NewFolder()
                     Dim input As String = WriteXml(folder, "plan.xml")
 
+                    Dim before As Date = Now.AddSeconds(-1)
                     SignFiles(input)
+                    Dim after As Date = Now
 
                     Dim output As String = Path.Combine(folder, "plan_Signed.xml")
                     Dim doc As New XmlDocument
@@ -23,7 +25,11 @@ Public Class SigningTests
                     Assert.Equal("XML file signed as - " & output, main.ToolStripStatusLabel1.Text)
                     Dim row As String() = Cells(main.ListViewResults.Items(0))
                     Assert.Equal({"plan.xml", "Test Signer", "Test Signer", output, "Test Signer"}, row.Take(5).ToArray())
-                    Assert.NotEmpty(row(5))
+                    Dim offset As String = TimeZoneInfo.Local.GetUtcOffset(after).Hours.ToString("+0;-0") & ":00"
+                    Assert.Equal(19 + offset.Length, row(5).Length)
+                    Assert.EndsWith(offset, row(5))
+                    Assert.InRange(Date.ParseExact(row(5).Substring(0, 19), "yyyy-MM-ddTHH:mm:ss", Nothing), before, after)
+                    Assert.Equal(row(5), seal("DateTime", seal.NamespaceURI).InnerText)
                     Assert.Equal({"Rule 61G15-23.004, F.A.C.", Global.RenlaVik.My.MySettings.Default.QualifyingStatement, "File signed successfully."}, row.Skip(6).ToArray())
                     ExitMain(main)
                 End Sub)

@@ -72,23 +72,23 @@ Public Class formCertificate
             Dim address = CertificateList.Locate(locate)
             Dim location
             ' Assigning the object taken from Items keeps SelectedItem pointing at an entry the
-            ' combo actually holds.
-            For Each location In Me.ComboBoxStoreLocation.Items
-                If location = address.StoreLocation Then
-                    Me.ComboBoxStoreLocation.SelectedItem = location
-                    Exit For
-                End If
-            Next
-            Dim name
-            For Each name In Me.ComboBoxStoreName.Items
-                If name = address.StoreName Then
-                    Me.ComboBoxStoreName.SelectedItem = name
-                    Exit For
-                End If
-            Next
-            ' Called directly because FormNotLoaded suppresses the store combo handlers. If the
-            ' saved identifier cannot be parsed or located, the exception skips this call and the
-            ' list stays empty until a store is chosen.
+            ' combo actually holds. An identifier that is not located keeps the saved store.
+            If address IsNot Nothing Then
+                For Each location In Me.ComboBoxStoreLocation.Items
+                    If location = address.StoreLocation Then
+                        Me.ComboBoxStoreLocation.SelectedItem = location
+                        Exit For
+                    End If
+                Next
+                Dim name
+                For Each name In Me.ComboBoxStoreName.Items
+                    If name = address.StoreName Then
+                        Me.ComboBoxStoreName.SelectedItem = name
+                        Exit For
+                    End If
+                Next
+            End If
+            ' Called directly because FormNotLoaded suppresses the store combo handlers.
             LoadCertificateFromStore()
             If locate.Thumbprint <> "" Then
                 Dim v As classX509Certificate

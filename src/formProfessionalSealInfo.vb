@@ -34,8 +34,9 @@ Public Class formProfessionalSealInfo
     End Sub
 
     Private Sub ButtonSetupRules_Click(sender As Object, e As EventArgs) Handles ButtonSetupRules.Click
-        Dim formSetupRules As New formSetupRules()
-        If formSetupRules.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+        Using formSetupRules As New formSetupRules()
+            If formSetupRules.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+        End Using
         ' The rebuild reselects the saved key from ProfSealInfo, not the selection made in this
         ' dialog.
         LoadComboBoxProfessionalsRules()

@@ -69,8 +69,8 @@ Module moduleProcessSigning
                 ' Leaves at once, but Finally still restores the cursor and closes the indicator.
                 If ProgramExited Then Exit Sub
 
-                ' Cancel is checked only between files, so the current file always runs to the
-                ' end.
+                ' The worker stops the current file at its next cancel check; the loop stops here,
+                ' before the next file.
                 If ProcessingCanceled Then Exit For
 
             Next
@@ -152,7 +152,8 @@ Module moduleProcessSigning
 
     Private Sub WorkCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs)
         ' A canceled worker has no result: reading it throws, and the loop would never be released.
-        If Not e.Cancelled Then Status = CStr(e.Result)
+        ' Its row shows the cancel, not the status left by the file before.
+        If Not e.Cancelled Then Status = CStr(e.Result) Else CertInfoSelect.StatusMessage = "Signing process canceled."
         ' Clearing wait releases the polling loop in SignXmlFile.
         wait = False
     End Sub

@@ -51,8 +51,6 @@ Public Class CertificateTests
                             Dim dialog = TryCast(window, formCertificate)
                             If dialog Is Nothing Then Return DialogResult.OK
                             Dim names = Function() dialog.ComboBoxCertificates.Items.Cast(Of classX509Certificate).Select(Function(c) c.DisplayName).ToArray()
-                            dialog.ComboBoxStoreName.SelectedItem = StoreName.Root
-                            dialog.ComboBoxStoreName.SelectedItem = StoreName.My
                             current = names()
                             dialog.CheckBoxShowShowCurrentOnly.Checked = False
                             listed = names()

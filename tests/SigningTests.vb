@@ -71,18 +71,29 @@ Public Class SigningTests
                     Dim main As formMain = StartMain()
                     ChoosePfx(main, "valid.pfx", "secret")
                     Dim folder As String = NewFolder()
+                    ' The first file is a pipe: the worker, reading it, waits until Cancel has been clicked.
+                    Dim pipe As String = Path.Combine(folder, "pipe.xml")
+                    Process.Start("mkfifo", """" & pipe & """").WaitForExit()
+                    Dim started As Boolean = False
                     Using timer As New Windows.Forms.Timer With {.Interval = 10}
                         AddHandler timer.Tick, Sub()
                                                    Dim progress = Application.OpenForms.OfType(Of formProgressIndicator).FirstOrDefault(Function(f) f.Visible)
-                                                   If progress IsNot Nothing Then progress.ButtonProcessCancel.PerformClick()
+                                                   If progress Is Nothing OrElse started Then Exit Sub
+                                                   started = True
+                                                   Threading.Tasks.Task.Run(Sub()
+                                                                                Using writer As New StreamWriter(pipe)
+                                                                                    progress.Invoke(Sub() progress.ButtonProcessCancel.PerformClick())
+                                                                                    writer.Write("<plan/>")
+                                                                                End Using
+                                                                            End Sub)
                                                End Sub
                         timer.Start()
-                        Dim big As String = Path.Combine(folder, "big.xml")
-                        File.WriteAllText(big, "<plan>" & String.Join("", Enumerable.Repeat("<sheet number=""1"">Bridge</sheet>", 200000)) & "</plan>")
-                        SignFiles(big, WriteXml(folder, "b.xml"), WriteXml(folder, "c.xml"))
+                        SignFiles(pipe, WriteXml(folder, "b.xml"), WriteXml(folder, "c.xml"))
                     End Using
                     Assert.Equal("Signing process canceled.", main.ToolStripStatusLabel1.Text)
                     Assert.Equal(1, main.ListViewResults.Items.Count)
+                    Assert.Equal("Signing process canceled.", Cells(main.ListViewResults.Items(0)).Last())
+                    Assert.False(File.Exists(Path.Combine(folder, "pipe_Signed.xml")))
                     Assert.False(File.Exists(Path.Combine(folder, "b_Signed.xml")))
                     Assert.False(modMain.ProcessingCanceled)
                     ExitMain(main)

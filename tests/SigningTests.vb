@@ -71,25 +71,8 @@ Public Class SigningTests
                     Dim main As formMain = StartMain()
                     ChoosePfx(main, "valid.pfx", "secret")
                     Dim folder As String = NewFolder()
-                    ' The first file is a pipe: the worker, reading it, waits until Cancel has been clicked.
                     Dim pipe As String = Path.Combine(folder, "pipe.xml")
-                    Process.Start("mkfifo", """" & pipe & """").WaitForExit()
-                    Dim started As Boolean = False
-                    Using timer As New Windows.Forms.Timer With {.Interval = 10}
-                        AddHandler timer.Tick, Sub()
-                                                   Dim progress = Application.OpenForms.OfType(Of formProgressIndicator).FirstOrDefault(Function(f) f.Visible)
-                                                   If progress Is Nothing OrElse started Then Exit Sub
-                                                   started = True
-                                                   Threading.Tasks.Task.Run(Sub()
-                                                                                Using writer As New StreamWriter(pipe)
-                                                                                    progress.Invoke(Sub() progress.ButtonProcessCancel.PerformClick())
-                                                                                    writer.Write("<plan/>")
-                                                                                End Using
-                                                                            End Sub)
-                                               End Sub
-                        timer.Start()
-                        SignFiles(pipe, WriteXml(folder, "b.xml"), WriteXml(folder, "c.xml"))
-                    End Using
+                    CancelWhileReading(pipe, Sub() SignFiles(pipe, WriteXml(folder, "b.xml"), WriteXml(folder, "c.xml")))
                     Assert.Equal("Signing process canceled.", main.ToolStripStatusLabel1.Text)
                     Assert.Equal(1, main.ListViewResults.Items.Count)
                     Assert.Equal("Signing process canceled.", Cells(main.ListViewResults.Items(0)).Last())

@@ -136,6 +136,27 @@ Public Module TestHelpers
     End Sub
 
     ''' <summary>
+    ''' Makes pipe a named pipe and runs body, which signs or verifies it first. The worker waits
+    ''' while it reads the pipe: Cancel is clicked then, and only after that does the pipe give it
+    ''' a document. A shell writes it, since Mono refuses a writer in this process while the file
+    ''' is open for reading.
+    ''' </summary>
+    Public Sub CancelWhileReading(pipe As String, body As Action)
+        Process.Start("mkfifo", """" & pipe & """").WaitForExit()
+        Dim writer As New ProcessStartInfo("sh", "-c ""exec 3>$0; echo opened; read go; printf '<plan/>' >&3"" " & pipe) With {
+            .UseShellExecute = False, .RedirectStandardInput = True, .RedirectStandardOutput = True}
+        Using shell As Process = Process.Start(writer)
+            Dim cancel = Threading.Tasks.Task.Run(Sub()
+                                                      shell.StandardOutput.ReadLine()
+                                                      modMain.frmMain.Invoke(Sub() Application.OpenForms.OfType(Of formProgressIndicator).First(Function(f) f.Visible).ButtonProcessCancel.PerformClick())
+                                                      shell.StandardInput.WriteLine()
+                                                  End Sub)
+            body()
+            cancel.Wait()
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' The cells of a Results row.
     ''' </summary>
     Public Function Cells(item As ListViewItem) As String()

@@ -71,6 +71,10 @@ Public Class VerifyTests
                     Assert.Equal("Signature key data missing.", Status(main))
                     VerifyFiles(Edited(signed, Sub(doc) doc.DocumentElement.AppendChild(doc.DocumentElement.LastChild.CloneNode(True))))
                     Assert.Equal("Multiple digital signatures found.", Status(main))
+
+                    Dim pipe As String = Path.Combine(Path.GetDirectoryName(signed), "pipe.xml")
+                    CancelWhileReading(pipe, Sub() VerifyFiles(pipe, signed))
+                    Assert.Equal("Verifying process canceled.", main.ToolStripStatusLabel1.Text)
                     ExitMain(main)
                 End Sub)
     End Sub

@@ -7,8 +7,7 @@ Public Class formMain
     Private FormLoaded As Boolean = False
 
     ''' <summary>
-    ''' These values match the column order of ListViewResults. Some code uses the literals 3 (Path)
-    ''' and 7 (Statement) instead of these names.
+    ''' These values match the column order of ListViewResults.
     ''' </summary>
     Public Enum Cols As Integer
         Name = 0
@@ -151,7 +150,7 @@ Public Class formMain
     End Sub
 
     ''' <summary>
-    ''' KeyDown records whether the key was backspace (key code 8). The KeyPress that follows uses
+    ''' KeyDown records whether the key was backspace. The KeyPress that follows uses
     ''' this to let backspace through the character filter.
     ''' </summary>
     Private keyflag As Boolean = False
@@ -162,7 +161,7 @@ Public Class formMain
             OutputOptionsToolStripMenuItem.HideDropDown()
         End If
 
-        If e.KeyCode = 8 Then
+        If e.KeyCode = Keys.Back Then
             keyflag = True 'If backspace key 
         Else
             keyflag = False
@@ -248,17 +247,16 @@ Public Class formMain
         End If
 
         Try
-            ' The Tag holds the input file name. SubItems(3), the Path column, holds the output
-            ' file.
+            ' The Tag holds the input file name. The Path column holds the output file.
             Dim certinfo As classX509Certificate = TryCast(CurrentResultsLVI.Tag, classX509Certificate)
 
             Dim diInput As System.IO.DirectoryInfo = New System.IO.FileInfo(certinfo.Filename).Directory
-            Dim diOutput As System.IO.DirectoryInfo = New System.IO.FileInfo(CurrentResultsLVI.SubItems(3).Text).Directory
+            Dim diOutput As System.IO.DirectoryInfo = New System.IO.FileInfo(CurrentResultsLVI.SubItems(Cols.Path).Text).Directory
 
             Dim inputfolder As String = diInput.FullName
             Dim inputfile As String = certinfo.Filename
             Dim outputfolder As String = diOutput.FullName
-            Dim outputfile As String = New System.IO.FileInfo(CurrentResultsLVI.SubItems(3).Text).FullName
+            Dim outputfile As String = New System.IO.FileInfo(CurrentResultsLVI.SubItems(Cols.Path).Text).FullName
 
             ' Plain string comparison, so case matters. When input and output are the same file or
             ' folder, a single menu item replaces the Input/Output submenu.
@@ -283,9 +281,8 @@ Public Class formMain
             Else
                 ShowCertificateToolStripMenuItem.Enabled = True
             End If
-            ' SubItems(7) is the Qualifying Statement column. The menu item is hidden when that
-            ' column is blank.
-            If Trim(CurrentResultsLVI.SubItems(7).Text) <> "" Then
+            ' The menu item is hidden when the Qualifying Statement column is blank.
+            If Trim(CurrentResultsLVI.SubItems(Cols.Statement).Text) <> "" Then
                 ShowQualifyingStatementToolStripMenuItem.Visible = True
             Else
                 ShowQualifyingStatementToolStripMenuItem.Visible = False
@@ -300,7 +297,7 @@ Public Class formMain
     End Sub
 
     Private Sub ShowQualifyingStatementToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ShowQualifyingStatementToolStripMenuItem.Click
-        MsgBox(CurrentResultsLVI.SubItems(7).Text, MsgBoxStyle.Information, "Qualifying Statement")
+        MsgBox(CurrentResultsLVI.SubItems(Cols.Statement).Text, MsgBoxStyle.Information, "Qualifying Statement")
     End Sub
 
     Private Sub InputFolderToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles InputFolderToolStripMenuItem.Click
@@ -313,7 +310,7 @@ Public Class formMain
 
     Private Sub OpenOutputFolder()
         Try
-            Dim di As New System.IO.FileInfo(CurrentResultsLVI.SubItems(3).Text)
+            Dim di As New System.IO.FileInfo(CurrentResultsLVI.SubItems(Cols.Path).Text)
             OpenContent(di.Directory)
         Catch ex As Exception
 
@@ -354,7 +351,7 @@ Public Class formMain
 
     Private Sub OpenOutputFile()
         Try
-            Dim fiOutput As New System.IO.FileInfo(CurrentResultsLVI.SubItems(3).Text)
+            Dim fiOutput As New System.IO.FileInfo(CurrentResultsLVI.SubItems(Cols.Path).Text)
             OpenFile(fiOutput)
         Catch ex As Exception
 

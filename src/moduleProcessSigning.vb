@@ -178,10 +178,8 @@ Module moduleProcessSigning
                 Dim keyAlgorithm As String = oId.FriendlyName
                 If CertInfoSelect.Certificate.HasPrivateKey Then
                     If keyAlgorithm = DSA_Key Then
-                        DSAPK = New DSACryptoServiceProvider()
                         DSAPK = CertInfoSelect.Certificate.PrivateKey
                     Else
-                        RSAPK = New RSACryptoServiceProvider()
                         RSAPK = CertInfoSelect.Certificate.PrivateKey
                     End If
                 Else
@@ -240,7 +238,7 @@ Module moduleProcessSigning
                     Exit Sub
                 End If
 
-                Dim signxml As Object = New SignedXml(xmlDoc)
+                Dim signxml As New SignedXml(xmlDoc)
 
                 If keyAlgorithm = DSA_Key Then
                     signxml.SigningKey = DSAPK

@@ -1,13 +1,7 @@
-Imports System.Reflection
 Imports System.Security.Cryptography.Xml
-Imports System.Security.Cryptography
 Imports System.Security.Cryptography.X509Certificates
-Imports System.Security
-Imports System.Collections.Generic
 Imports System.ComponentModel
 Imports System.Threading
-Imports System.Text
-Imports System.BitConverter
 Imports System.IO
 Imports System.Xml
 
@@ -118,7 +112,7 @@ Module moduleProcessVerify
 
                 If Trim(CertInfo.SignedDate) <> "" Then
                     itm = frmMain.ListViewSignatureProperties.Items.Add(StringEN.DateTimeSigned)
-                    itm.SubItems.Add(CertInfo.SignedDate.ToString)
+                    itm.SubItems.Add(CertInfo.SignedDate)
                     itm.ImageIndex = ListViewImageIndex.DateTimeSignedIcon
                 End If
                 If Trim(CertInfo.SignedBy) <> "" Then

@@ -12,10 +12,10 @@ Public Class formProfessionalSealInfo
     End Sub
 
     Private Sub ComboBoxProfessionalsRules_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBoxProfessionalsRules.SelectedIndexChanged
-        Dim comboBoxItem As DictionaryEntry = DirectCast(ComboBoxProfessionalsRules().SelectedItem, DictionaryEntry)
+        Dim comboBoxItem As DictionaryEntry = DirectCast(ComboBoxProfessionalsRules.SelectedItem, DictionaryEntry)
         TextBoxProfessionalRuleText.Text = comboBoxItem.Value
         ' Only the "Other" rule text can be edited. Rule texts from the list stay read-only.
-        If ComboBoxProfessionalsRules().SelectedItem.key = "Other" Then
+        If ComboBoxProfessionalsRules.SelectedItem.key = "Other" Then
             TextBoxProfessionalRuleText.ReadOnly = False
         Else
             TextBoxProfessionalRuleText.ReadOnly = True
@@ -27,7 +27,7 @@ Public Class formProfessionalSealInfo
             .LegalReference = TextBoxProfessionalRuleText.Text
             .Signatory = TextBoxSignatorCommonName.Text
             .QualifyingStatement = TextBoxQualifyingStatement.Text
-            .LegalReferenceKey = DirectCast(ComboBoxProfessionalsRules().SelectedItem, DictionaryEntry).Key
+            .LegalReferenceKey = DirectCast(ComboBoxProfessionalsRules.SelectedItem, DictionaryEntry).Key
             .Exclude = CheckBoxExcludeProfessionalSealInformation.Checked
         End With
         Me.Close()
@@ -43,9 +43,7 @@ Public Class formProfessionalSealInfo
     End Sub
 
     Private Sub LoadComboBoxProfessionalsRules()
-        Dim widgetComboBoxProfessionalsRules = ComboBoxProfessionalsRules()
-
-        With widgetComboBoxProfessionalsRules
+        With ComboBoxProfessionalsRules
             .Items.Clear()
 
             For Each s As DictionaryEntry In ProfSealInfo.RuleList

@@ -57,14 +57,13 @@ Module modMain
         Dim log As New FileInfo(LogFileName)
         Dim bProcessStartup As Boolean = False
         Try
-            Dim frmStartInfo As New ProcessStartInfo(log.FullName)
-            frmStartInfo.UseShellExecute = True
-            System.Diagnostics.Process.Start(frmStartInfo)
+            Dim startInfo As New ProcessStartInfo(log.FullName)
+            startInfo.UseShellExecute = True
+            System.Diagnostics.Process.Start(startInfo)
             bProcessStartup = True
         Catch
             Try
-                Dim frmProcess As New Process()
-                With frmProcess
+                With New Process()
                     .StartInfo.FileName = "notepad.exe"
                     .StartInfo.Arguments = log.FullName
                     .StartInfo.UseShellExecute = False
@@ -248,9 +247,9 @@ Module modMain
 
         Dim bProcessStartup As Boolean = False
         Try
-            Dim frmStartInfo As New ProcessStartInfo(fi.FullName)
-            frmStartInfo.UseShellExecute = True
-            System.Diagnostics.Process.Start(frmStartInfo)
+            Dim startInfo As New ProcessStartInfo(fi.FullName)
+            startInfo.UseShellExecute = True
+            System.Diagnostics.Process.Start(startInfo)
             bProcessStartup = True
         Catch
             If FI_IS_FILE Then

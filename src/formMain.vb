@@ -206,7 +206,7 @@ Public Class formMain
         CertificateSettings.OutputSuffix = ToolStripTextBoxSuffix.Text
     End Sub
 
-    Private Sub OptionsToolStripMenuItem1_DropDownClosed(ByVal sender As Object, ByVal e As EventArgs) Handles OutputOptionsToolStripMenuItem.DropDownClosed
+    Private Sub OutputOptionsToolStripMenuItem_DropDownClosed(ByVal sender As Object, ByVal e As EventArgs) Handles OutputOptionsToolStripMenuItem.DropDownClosed
         Dim folder As String = CertificateSettings.OutputFolder
         If Trim(folder) = "" Then
             folder = "Not specified"
@@ -218,7 +218,7 @@ Public Class formMain
     ''' The same summary is shown when the Options menu opens and when it closes, so it reflects any
     ''' edit just made.
     ''' </summary>
-    Private Sub OptionsToolStripMenuItem1_DropDownOpened(ByVal sender As Object, ByVal e As EventArgs) Handles OutputOptionsToolStripMenuItem.DropDownOpened
+    Private Sub OutputOptionsToolStripMenuItem_DropDownOpened(ByVal sender As Object, ByVal e As EventArgs) Handles OutputOptionsToolStripMenuItem.DropDownOpened
         Dim folder As String = CertificateSettings.OutputFolder
         If Trim(folder) = "" Then
             folder = "Not specified"
@@ -324,8 +324,8 @@ Public Class formMain
     Private Sub OpenInputFolder()
         Try
             Dim certinfo As classX509Certificate = TryCast(CurrentResultsLVI.Tag, classX509Certificate)
-            Dim diOutput As System.IO.DirectoryInfo = New System.IO.FileInfo(certinfo.Filename).Directory
-            OpenContent(diOutput)
+            Dim diInput As System.IO.DirectoryInfo = New System.IO.FileInfo(certinfo.Filename).Directory
+            OpenContent(diInput)
         Catch ex As Exception
 
         End Try
@@ -338,8 +338,8 @@ Public Class formMain
     Private Sub OpenInputFile()
         Try
             Dim certinfo As classX509Certificate = TryCast(CurrentResultsLVI.Tag, classX509Certificate)
-            Dim fiOutput As New System.IO.FileInfo(certinfo.Filename)
-            OpenFile(fiOutput)
+            Dim fiInput As New System.IO.FileInfo(certinfo.Filename)
+            OpenFile(fiInput)
         Catch ex As Exception
 
         End Try
